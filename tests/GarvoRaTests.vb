@@ -25,7 +25,7 @@ Public Class GarvoRaTests
         Dim vForm As New ServiceTestForm
         vForm.Show()
         Assert.EndsWith("Service started", LastLog())
-        CType(vForm.Controls("ButtonViewCacheFolde"), Button).PerformClick()
+        CType(vForm.Controls("ButtonViewCacheFolder"), Button).PerformClick()
         Dim vLog() As String = File.ReadAllLines(ClassLibraryCommLW.LogFilePath)
         Assert.EndsWith("Cache folder: Docs", vLog(1))
         Assert.EndsWith("Cache folder: " & Path.Combine("Docs", "Sub"), vLog(2))

@@ -23,7 +23,7 @@ Partial Class ServiceTestForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.lblStatus = New System.Windows.Forms.Label()
-        Me.ButtonViewCacheFolde = New System.Windows.Forms.Button()
+        Me.ButtonViewCacheFolder = New System.Windows.Forms.Button()
         Me.ButtonViewCacheFile = New System.Windows.Forms.Button()
         Me.TextBoxCacheFolderPath = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
@@ -38,14 +38,14 @@ Partial Class ServiceTestForm
         Me.lblStatus.TabIndex = 0
         Me.lblStatus.Text = "Service is RUNNING"
         '
-        'ButtonViewCacheFolde
+        'ButtonViewCacheFolder
         '
-        Me.ButtonViewCacheFolde.Location = New System.Drawing.Point(12, 52)
-        Me.ButtonViewCacheFolde.Name = "ButtonViewCacheFolde"
-        Me.ButtonViewCacheFolde.Size = New System.Drawing.Size(116, 23)
-        Me.ButtonViewCacheFolde.TabIndex = 1
-        Me.ButtonViewCacheFolde.Text = "View Cache Folder"
-        Me.ButtonViewCacheFolde.UseVisualStyleBackColor = True
+        Me.ButtonViewCacheFolder.Location = New System.Drawing.Point(12, 52)
+        Me.ButtonViewCacheFolder.Name = "ButtonViewCacheFolder"
+        Me.ButtonViewCacheFolder.Size = New System.Drawing.Size(116, 23)
+        Me.ButtonViewCacheFolder.TabIndex = 1
+        Me.ButtonViewCacheFolder.Text = "View Cache Folder"
+        Me.ButtonViewCacheFolder.UseVisualStyleBackColor = True
         '
         'ButtonViewCacheFile
         '
@@ -70,7 +70,7 @@ Partial Class ServiceTestForm
         Me.ClientSize = New System.Drawing.Size(432, 139)
         Me.Controls.Add(Me.TextBoxCacheFolderPath)
         Me.Controls.Add(Me.ButtonViewCacheFile)
-        Me.Controls.Add(Me.ButtonViewCacheFolde)
+        Me.Controls.Add(Me.ButtonViewCacheFolder)
         Me.Controls.Add(Me.lblStatus)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
@@ -82,7 +82,7 @@ Partial Class ServiceTestForm
     End Sub
 
     Friend WithEvents lblStatus As System.Windows.Forms.Label
-    Friend WithEvents ButtonViewCacheFolde As System.Windows.Forms.Button
+    Friend WithEvents ButtonViewCacheFolder As System.Windows.Forms.Button
     Friend WithEvents ButtonViewCacheFile As System.Windows.Forms.Button
     Friend WithEvents TextBoxCacheFolderPath As System.Windows.Forms.TextBox
 End Class

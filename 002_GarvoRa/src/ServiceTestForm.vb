@@ -12,7 +12,7 @@ Public Class ServiceTestForm
         mServiceMain.StopServiceInForm()
     End Sub
 
-    Private Sub ButtonViewCacheFolder_Click(sender As Object, e As EventArgs) Handles ButtonViewCacheFolde.Click
+    Private Sub ButtonViewCacheFolder_Click(sender As Object, e As EventArgs) Handles ButtonViewCacheFolder.Click
         ClassCommGetFolderCache.CacheListLoggerViewChache()
     End Sub
 
