@@ -229,11 +229,9 @@ Public Class ClassRecentFile
     End Sub
 
     Public Function GetList() As ArrayList
-        Dim vList As New ArrayList
         ' This is a shallow copy, so adding or removing entries in the result does not change this
         ' list.
-        vList = mPathList.Clone
-        Return vList
+        Return mPathList.Clone
     End Function
 
 

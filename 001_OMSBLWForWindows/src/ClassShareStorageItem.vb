@@ -62,8 +62,7 @@ Public Class ClassShareStorageItem
         Dim words() As String = pSizeData.Split(stringSeparators, StringSplitOptions.None)
         stringSeparators = {"/"}
         Dim sizeWords() As String = words(1).Split(stringSeparators, StringSplitOptions.None)
-        Dim pShareStorageItem As ClassShareStorageItem = New ClassShareStorageItem(words(0), sizeWords(0), sizeWords(1))
-        Return pShareStorageItem
+        Return New ClassShareStorageItem(words(0), sizeWords(0), sizeWords(1))
     End Function
 
 End Class
