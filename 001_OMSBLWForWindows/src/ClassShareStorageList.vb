@@ -28,11 +28,11 @@ Public Class ClassShareStorageList
             usedString1 = pSizeString.Substring(0, pSizeString.Length - 1).Substring(1)
             stringSeparators = {","}
             words = usedString1.Split(stringSeparators, StringSplitOptions.None)
-            Dim pOneBusyoString As String
-            Dim pItem As ClassShareStorageItem
-            For Each pOneBusyoString In words
-                pItem = ClassShareStorageItem.Parse(pOneBusyoString)
-                mList.Add(pItem)
+            Dim vOneBusyoString As String
+            Dim vItem As ClassShareStorageItem
+            For Each vOneBusyoString In words
+                vItem = ClassShareStorageItem.Parse(vOneBusyoString)
+                mList.Add(vItem)
             Next
 
         Catch ex As Exception
